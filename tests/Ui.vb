@@ -1,0 +1,34 @@
+' Helpers for driving the program's forms from a test: the program's main form as My.Application makes it, and a message pump.
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Module Ui
+    ' Form1 as the program starts it: My.Application's OnCreateMainForm makes the default instance its main form, then it is shown.
+    Function StartMainForm() As Form1
+        Dim app As New 魔兽地图下载工具.My.MyApplication
+        GetType(魔兽地图下载工具.My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
+        Dim main As Form1 = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(app)
+        Assert.Same(魔兽地图下载工具.My.MyProject.Forms.Form1, main)
+        main.Show()
+        Pump(Function() main.Visible)
+        Return main
+    End Function
+
+    Sub CloseAll()
+        For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
+            f.Dispose()
+        Next
+        魔兽地图下载工具.My.MyProject.Forms.Form1 = Nothing
+    End Sub
+
+    ' Pumps the message queue until the condition holds, failing after the time-out.
+    Sub Pump(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+        Dim till As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > till Then Throw New TimeoutException("condition not met in time")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+End Module
