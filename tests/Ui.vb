@@ -4,14 +4,15 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Module Ui
-    ' Form1 as the program starts it: My.Application's OnCreateMainForm makes the default instance its main form, then it is shown.
+    ' Form1 as the program starts it: My.Application's OnCreateMainForm makes the default instance its main form, then it is shown;
+    ' returns once its start-up fetch is done.
     Function StartMainForm() As Form1
         Dim app As New 魔兽地图下载工具.My.MyApplication
         GetType(魔兽地图下载工具.My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
         Dim main As Form1 = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(app)
         Assert.Same(魔兽地图下载工具.My.MyProject.Forms.Form1, main)
         main.Show()
-        Pump(Function() main.Visible)
+        Pump(Function() main.ToolStripStatusLabel1.Text = "     等待中......")
         Return main
     End Function
 
@@ -20,6 +21,16 @@ Module Ui
             f.Dispose()
         Next
         魔兽地图下载工具.My.MyProject.Forms.Form1 = Nothing
+    End Sub
+
+    ' The page the program writes to a temp path, once it is written; any earlier copy is removed first by Forget.
+    Function Written(ByVal path As String) As String
+        Pump(Function() IO.File.Exists(path) AndAlso New IO.FileInfo(path).Length > 0)
+        Return IO.File.ReadAllText(path)
+    End Function
+
+    Sub Forget(ByVal path As String)
+        IO.File.Delete(path)
     End Sub
 
     ' Pumps the message queue until the condition holds, failing after the time-out.

@@ -1,0 +1,85 @@
+' Newest maps, search and ads through Form1, with the site stand-in as the HTTP proxy (stubs/site.sh).
+Public Class SiteTests
+    Implements IDisposable
+
+    <Fact>
+    Sub NewestMapsPageHoldsTheNewestMapsUnderTheHeader()
+        Forget("C:\WINDOWS\temp\最新地图.html")
+        Dim main = StartMainForm()
+        Dim page = Written("C:\WINDOWS\temp\最新地图.html")
+        Assert.StartsWith(main.TextBox2.Text, page)
+        Dim names = {"仙之侠道 Tower Edition", "三国争霸 6.0", "Tower Defense Classic", "冰封守卫战 2.1"}
+        Dim places = names.Select(Function(n) page.IndexOf(">" & n & "</a>")).ToArray()
+        Assert.DoesNotContain(-1, places)
+        Assert.Equal(places.OrderBy(Function(i) i), places)
+        Assert.DoesNotContain("Footman Frenzy", page)
+    End Sub
+
+    <Fact>
+    Sub SearchWritesExactlyTheMatchingMaps()
+        Dim main = StartMainForm()
+        Assert.Equal({"Tower Defense Classic", "仙之侠道 Tower Edition"}, Search(main, "tower"))
+        Assert.Empty(Search(main, "不存在的地图"))
+    End Sub
+
+    Private Function Search(ByVal main As Form1, ByVal keyword As String) As String()
+        Forget("C:\WINDOWS\temp\地图下载.html")
+        main.TextBox1.Text = keyword
+        Assert.True(main.Button1.Enabled)
+        main.Button1.PerformClick()
+        Dim page = Written("C:\WINDOWS\temp\地图下载.html")
+        Assert.StartsWith(main.TextBox5.Text, page)
+        Return Text.RegularExpressions.Regex.Matches(page, "<a href=""/Soft/\d+\.html"">([^<]*)</a>").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToArray()
+    End Function
+
+    <Fact>
+    Sub AdLinesRotateThePageTextsAtItsInterval()
+        Dim main = StartMainForm()
+        Dim lines = {main.LinkLabel1, main.LinkLabel2}
+        Dim expected = {({"新图推荐：冰封守卫战", "Tower Defense Classic 更新", "三国争霸 6.0 上线", "欢迎投稿地图"}),
+                        ({"每周地图排行", "Footman Frenzy 5.4", "仙之侠道 Tower Edition", "联系广告合作"})}
+        Dim seen = {New List(Of String), New List(Of String)}
+        Dim times = {New List(Of Date), New List(Of Date)}
+        Pump(Function()
+                 For i = 0 To 1
+                     Dim text = lines(i).Text
+                     If text <> "" AndAlso (seen(i).Count = 0 OrElse seen(i).Last() <> text) Then
+                         seen(i).Add(text)
+                         times(i).Add(Now)
+                         Assert.InRange(lines(i).Left * 2 + lines(i).Width - main.Width, -1, 1)
+                     End If
+                 Next
+                 Return seen(0).Count >= 6 AndAlso seen(1).Count >= 6
+             End Function, 30)
+        For i = 0 To 1
+            Dim start = Array.IndexOf(expected(i), seen(i)(0))
+            Assert.Equal(Enumerable.Range(0, 6).Select(Function(k) expected(i)((start + k) Mod 4)), seen(i).Take(6))
+            For k = 2 To 5
+                Assert.InRange((times(i)(k) - times(i)(k - 1)).TotalMilliseconds, 1500, 2600)
+            Next
+        Next
+        Assert.Equal(2000, main.Timer2.Interval)
+        Assert.Equal(2000, main.Timer3.Interval)
+    End Sub
+
+    <Fact>
+    Sub GetStringCutsBetweenStartAndTheNextEnd()
+        Dim form As New Form1
+        Assert.Equal("c", form.GetString("a)b(c)d", "(", ")"))
+        Assert.Equal("", form.GetString("a)b c)d", "(", ")"))
+        Assert.Equal("", form.GetString("a)b(c d", "(", ")"))
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Sub LobDotCnReadsThePageByBodyAndByText()
+        Dim form As New Form1
+        Assert.Contains("<h1>三国争霸 6.0</h1>", form.LobDotCn("http://war3.uuu9.com/Soft/104.html", True))
+        Assert.Contains("<h1>三国争霸 6.0</h1>", form.LobDotCn("http://war3.uuu9.com/Soft/104.html", False))
+        form.Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class
