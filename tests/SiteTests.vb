@@ -16,7 +16,7 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Sub SearchWritesExactlyTheMatchingMaps()
+    Sub SearchWritesExactlyTheMatchingMapsAndCompletes()
         Dim main = StartMainForm()
         Assert.Equal({"Tower Defense Classic", "仙之侠道 Tower Edition"}, Search(main, "tower"))
         Assert.Empty(Search(main, "不存在的地图"))
@@ -27,6 +27,9 @@ Public Class SiteTests
         main.TextBox1.Text = keyword
         Assert.True(main.Button1.Enabled)
         main.Button1.PerformClick()
+        Pump(Function() main.TextBox1.Text = "")
+        Assert.Equal("     搜索完毕......", main.ToolStripStatusLabel1.Text)
+        Assert.False(main.Button1.Enabled)
         Dim page = Written("C:\WINDOWS\temp\地图下载.html")
         Assert.StartsWith(main.TextBox5.Text, page)
         Return Text.RegularExpressions.Regex.Matches(page, "<a href=""/Soft/\d+\.html"">([^<]*)</a>").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToArray()

@@ -23,6 +23,13 @@ Module Ui
         魔兽地图下载工具.My.MyProject.Forms.Form1 = Nothing
     End Sub
 
+    ' Clicks the link with this text in a page shown by the WebBrowser stand-in (a LinkLabel).
+    Sub ClickLink(ByVal browser As LinkLabel, ByVal text As String)
+        Pump(Function() browser.Links.Cast(Of LinkLabel.Link).Any(Function(l) browser.Text.Substring(l.Start, l.Length) = text))
+        Dim link = browser.Links.Cast(Of LinkLabel.Link).First(Function(l) browser.Text.Substring(l.Start, l.Length) = text)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(browser, {New LinkLabelLinkClickedEventArgs(link)})
+    End Sub
+
     ' The page the program writes to a temp path, once it is written; any earlier copy is removed first by Forget.
     Function Written(ByVal path As String) As String
         Pump(Function() IO.File.Exists(path) AndAlso New IO.FileInfo(path).Length > 0)
