@@ -24,6 +24,7 @@ Namespace Global.System.Windows.Forms
 
         Public Sub New()
             UseMnemonic = False
+            Text = " "
         End Sub
 
         Public Property Url As Uri
@@ -65,8 +66,11 @@ Namespace Global.System.Windows.Forms
         End Sub
 
         ' The page's text with a line for each block, its links clickable; the head, scripts and styles are left out.
+        ' Mono's LinkLabel fails on a mouse move or focus change while its text is empty or its links changed under
+        ' the focus, so the text is never empty and the focus leaves before the links change.
         Private Sub 显示(ByVal uri As Uri, ByVal page As String)
             地址 = uri
+            If Focused Then FindForm().ActiveControl = Nothing
             page = Regex.Replace(page, "<(head|script|style)\b.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
             Dim shown As New Global.System.Text.StringBuilder
             Dim links As New List(Of LinkArea)
@@ -85,7 +89,7 @@ Namespace Global.System.Windows.Forms
                     shown.Append(Net.WebUtility.HtmlDecode(Regex.Replace(part.Value, "\s+", " ")))
                 End If
             Next
-            Text = shown.ToString()
+            Text = If(shown.Length = 0, " ", shown.ToString())
             Me.Links.Clear()
             For i = 0 To links.Count - 1
                 Me.Links.Add(links(i).Start, links(i).Length, targets(i))
