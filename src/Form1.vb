@@ -155,6 +155,8 @@ Public Class Form1
             Label3.Visible = False
             WebBrowser5.Visible = True
             ToolStripStatusLabel1.Text = "     载入完毕......"
+            If Form2.Visible Then Form2.WebBrowser1.Navigate(TextBox4.Text)
+            Form2.Show()
         Catch
         End Try
     End Sub

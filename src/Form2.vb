@@ -1,7 +1,6 @@
 Public Class Form2
 
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Address is read once at load; later box edits aren't followed.
         WebBrowser1.Navigate(Form1.TextBox4.Text)
     End Sub
 

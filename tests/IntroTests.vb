@@ -25,6 +25,19 @@ Public Class IntroTests
         AssertIntro(main, "104", "选择蜀魏吴三方之一，攻城略地，统一天下。", "平衡了骑兵与弓兵的属性。", "三国争霸 6.0 下载地址")
     End Sub
 
+    <Fact>
+    Sub DownloadAddressWindowOpensAndFollowsTheNextMap()
+        Dim main = StartMainForm()
+        ClickLink(main.WebBrowser4, "仙之侠道 Tower Edition")
+        Dim window = 魔兽地图下载工具.My.MyProject.Forms.Form2
+        Pump(Function() window.Visible AndAlso window.WebBrowser1.Text.Contains("仙之侠道 Tower Edition 下载地址"))
+        Assert.Equal("http://war3.uuu9.com/Soft/Down/105.html", window.WebBrowser1.Url.AbsoluteUri)
+        ClickLink(main.WebBrowser4, "三国争霸 6.0")
+        Pump(Function() window.WebBrowser1.Text.Contains("三国争霸 6.0 下载地址"))
+        Assert.Equal("http://war3.uuu9.com/Soft/Down/104.html", window.WebBrowser1.Url.AbsoluteUri)
+        Assert.Same(window, 魔兽地图下载工具.My.MyProject.Forms.Form2)
+    End Sub
+
     Private Sub AssertIntro(ByVal main As Form1, ByVal id As String, ByVal intro As String, ByVal extra As String, ByVal downloadTitle As String)
         Pump(Function() main.WebBrowser2.Text.Contains(intro))
         Assert.Contains(extra, main.WebBrowser2.Text)

@@ -66,6 +66,34 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Sub AdClickHandsOnlyHttpLinksToTheOpener()
+        ' A stand-in xdg-open first on PATH notes what it is handed.
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "opener-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim opened = IO.Path.Combine(folder, "opened.txt")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & opened & "'" & vbLf)
+        Shell("chmod +x " & IO.Path.Combine(folder, "xdg-open"), AppWinStyle.Hide, True)
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & path)
+        Try
+            Dim main = StartMainForm()
+            ClickAd(main.LinkLabel1, "欢迎投稿地图")
+            ClickAd(main.LinkLabel2, "联系广告合作")
+            ClickAd(main.LinkLabel1, "新图推荐：冰封守卫战")
+            Pump(Function() IO.File.Exists(opened))
+            Threading.Thread.Sleep(500)
+            Assert.Equal({"http://war3.uuu9.com/Soft/102.html"}, IO.File.ReadAllLines(opened))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+    End Sub
+
+    Private Sub ClickAd(ByVal line As LinkLabel, ByVal text As String)
+        Pump(Function() line.Text = text, 15)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(line, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
     Sub GetStringCutsBetweenStartAndTheNextEnd()
         Dim form As New Form1
         Assert.Equal("c", form.GetString("a)b(c)d", "(", ")"))
