@@ -1,6 +1,6 @@
 ' Stand-in for the IE renderer behind WebBrowser, which Mono has no engine for here; compiled in only off Windows,
 ' where Visual Basic binds this source type before the framework's. It loads a local path or an http address
-' (through the default proxy) on a worker thread, shows the page's text with its links clickable, and raises
+' (through the default proxy) on a thread of its own, shows the page's text with its links clickable, and raises
 ' DocumentCompleted on the thread that made it once loaded, also when loading fails. A link click sets StatusText
 ' to the link's absolute address and raises NewWindow; unless that is cancelled, it navigates there.
 Imports System.ComponentModel
@@ -43,7 +43,9 @@ Namespace Global.System.Windows.Forms
         End Property
 
         Public Sub Navigate(ByVal urlString As String)
-            Threading.ThreadPool.QueueUserWorkItem(Sub() Load(urlString.Trim()))
+            ' A thread of its own: a blocking load on a pool thread can starve the pool that completes it under Mono.
+            Dim loader As New Threading.Thread(Sub() Load(urlString.Trim())) With {.IsBackground = True}
+            loader.Start()
         End Sub
 
         Private Sub Load(ByVal address As String)
@@ -69,6 +71,7 @@ Namespace Global.System.Windows.Forms
         ' Mono's LinkLabel fails on a mouse move or focus change while its text is empty or its links changed under
         ' the focus, so the text is never empty and the focus leaves before the links change.
         Private Sub 显示(ByVal uri As Uri, ByVal page As String)
+            If IsDisposed Then Return
             地址 = uri
             If Focused Then FindForm().ActiveControl = Nothing
             page = Regex.Replace(page, "<(head|script|style)\b.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
@@ -102,7 +105,7 @@ Namespace Global.System.Windows.Forms
             If Threading.Thread.CurrentThread.ManagedThreadId = 界面线程 Then
                 MyBase.SetVisibleCore(value)
             Else
-                界面.Post(Sub() MyBase.SetVisibleCore(value), Nothing)
+                界面.Post(Sub() If Not IsDisposed Then MyBase.SetVisibleCore(value), Nothing)
             End If
         End Sub
 
