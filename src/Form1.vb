@@ -50,6 +50,10 @@ Public Class Form1
     Dim ad As String
     Dim ad2 As String
     Dim a As String
+    '网上取来的网页存为本地文件后,仍按 Internet 区域打开
+    Const 网页区域标记 As String = "<!-- saved from url=(0014)about:internet -->" + vbCrLf
+    '取页的线程一次一个,免得互相改写上面的变量
+    Dim 取页锁 As New Object
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         a = 0
         CheckForIllegalCrossThreadCalls = False
@@ -61,14 +65,16 @@ Public Class Form1
     Private Sub 最新地图()
         Try
             广告1 = LobDotCn("http://maps.example/war3.html", True)
-            最新地图变量 = LobDotCn(" http://war3.uuu9.com/", True)
+            最新地图变量 = LobDotCn("http://war3.uuu9.com/", True)
             最新地图变量2 = GetString(最新地图变量, "</h3>", "</div>")
-            最新地图变量2 = Replace(最新地图变量2, "<ul class=""newslist"">", TextBox2.Text)
-            My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\最新地图.html", 最新地图变量2, False)
-            WebBrowser4.Navigate("C:\WINDOWS\temp\最新地图.html")
-            WebBrowser4.Visible = True
-            PictureBox2.Visible = True
-            ToolStripStatusLabel1.Text = "     等待中......"
+            Invoke(New MethodInvoker(Sub()
+                最新地图变量2 = Replace(最新地图变量2, "<ul class=""newslist"">", TextBox2.Text)
+                My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\最新地图.html", 网页区域标记 + 最新地图变量2, False)
+                WebBrowser4.Navigate("C:\WINDOWS\temp\最新地图.html")
+                WebBrowser4.Visible = True
+                PictureBox2.Visible = True
+                ToolStripStatusLabel1.Text = "     等待中......"
+            End Sub))
         Catch
         End Try
     End Sub
@@ -77,35 +83,44 @@ Public Class Form1
     End Sub
 
     Private Sub 最新地图_简介()
-        Try
-            地图简介 = LobDotCn(TextBox3.Text, True)
-            地图简介2 = GetString(地图简介, "<div class=""content"">", "<div class=""m-10 cl"">")
-            地图简介2 = TextBox5.Text + 地图简介2
-            地图简介3 = GetString(地图简介, "<p>&nbsp;</p>", "</p>")
-            TextBox4.Text = GetString(地图简介, "<iframe marginheight=""0"" id=""iframe"" src=""", """")
-            My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图简介.html", 地图简介2 + 地图简介3, False)
-            WebBrowser2.Navigate("C:\WINDOWS\temp\地图简介.html")
-            WebBrowser2.Visible = True
-            PictureBox5.Visible = True
-            Label3.Visible = True
-            PictureBox2.Visible = False
-            ToolStripStatusLabel1.Text = "     正在载入下载地址......"
-            WebBrowser5.Navigate(TextBox4.Text)
-        Catch
-            地图简介 = LobDotCn(TextBox3.Text, True)
-            地图简介2 = GetString(地图简介, "<div class=""content"">", "<div class=""m-10 cl"">")
-            地图简介2 = TextBox5.Text + 地图简介2
-            地图简介3 = GetString(地图简介, "<p>&nbsp;</p>", "</p>")
-            TextBox4.Text = GetString(地图简介, "<iframe marginheight=""0"" id=""iframe"" src=""", """")
-            My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图简介2.html", 地图简介2 + 地图简介3, False)
-            WebBrowser2.Navigate("C:\WINDOWS\temp\地图简介2.html")
-            WebBrowser2.Visible = True
-            PictureBox5.Visible = True
-            Label3.Visible = True
-            PictureBox2.Visible = False
-            ToolStripStatusLabel1.Text = "     正在载入下载地址......"
-            WebBrowser5.Navigate(TextBox4.Text)
-        End Try
+        SyncLock 取页锁
+            Try
+                地图简介 = LobDotCn(TextBox3.Text, True)
+                Invoke(New MethodInvoker(Sub()
+                    地图简介2 = GetString(地图简介, "<div class=""content"">", "<div class=""m-10 cl"">")
+                    地图简介2 = TextBox5.Text + 地图简介2
+                    地图简介3 = GetString(地图简介, "<p>&nbsp;</p>", "</p>")
+                    TextBox4.Text = GetString(地图简介, "<iframe marginheight=""0"" id=""iframe"" src=""", """")
+                    My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图简介.html", 网页区域标记 + 地图简介2 + 地图简介3, False)
+                    WebBrowser2.Navigate("C:\WINDOWS\temp\地图简介.html")
+                    WebBrowser2.Visible = True
+                    PictureBox5.Visible = True
+                    Label3.Visible = True
+                    PictureBox2.Visible = False
+                    ToolStripStatusLabel1.Text = "     正在载入下载地址......"
+                    WebBrowser5.Navigate(TextBox4.Text)
+                End Sub))
+            Catch
+                Try
+                    地图简介 = LobDotCn(TextBox3.Text, True)
+                    Invoke(New MethodInvoker(Sub()
+                        地图简介2 = GetString(地图简介, "<div class=""content"">", "<div class=""m-10 cl"">")
+                        地图简介2 = TextBox5.Text + 地图简介2
+                        地图简介3 = GetString(地图简介, "<p>&nbsp;</p>", "</p>")
+                        TextBox4.Text = GetString(地图简介, "<iframe marginheight=""0"" id=""iframe"" src=""", """")
+                        My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图简介2.html", 网页区域标记 + 地图简介2 + 地图简介3, False)
+                        WebBrowser2.Navigate("C:\WINDOWS\temp\地图简介2.html")
+                        WebBrowser2.Visible = True
+                        PictureBox5.Visible = True
+                        Label3.Visible = True
+                        PictureBox2.Visible = False
+                        ToolStripStatusLabel1.Text = "     正在载入下载地址......"
+                        WebBrowser5.Navigate(TextBox4.Text)
+                    End Sub))
+                Catch
+                End Try
+            End Try
+        End SyncLock
     End Sub
     Private Sub WebBrowser3_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser3.DocumentCompleted
         Try
@@ -136,14 +151,16 @@ Public Class Form1
     End Sub
     Private Sub 最新地图_简介2()
         Try
-            PictureBox2.Visible = False
-            PictureBox4.Visible = True
-            Label2.Visible = True
-            WebBrowser2.Visible = False
-            Label1.Visible = False
-            PictureBox3.Visible = False
-            WebBrowser5.Visible = False
-            ToolStripStatusLabel1.Text = "     正在载入页面,获取URL......"
+            Invoke(New MethodInvoker(Sub()
+                PictureBox2.Visible = False
+                PictureBox4.Visible = True
+                Label2.Visible = True
+                WebBrowser2.Visible = False
+                Label1.Visible = False
+                PictureBox3.Visible = False
+                WebBrowser5.Visible = False
+                ToolStripStatusLabel1.Text = "     正在载入页面,获取URL......"
+            End Sub))
         Catch
         End Try
     End Sub
@@ -171,12 +188,16 @@ Public Class Form1
         thr3.Start()
     End Sub
     Private Sub 地图下载_搜索()
-        ToolStripStatusLabel1.Text = "     正在进行搜索,请稍后......"
-        地图下载 = LobDotCn("http://war3.uuu9.com/Soft/Search.aspx?radiobutton=radiobutton&keyword=" + TextBox1.Text, True)
-        地图下载2 = GetString(地图下载, "下载列表</h2>", "<div class=""minbar"">")
-        地图下载2 = TextBox5.Text + 地图下载2
-        My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图下载.html", 地图下载2, False)
-        WebBrowser6.Navigate("C:\WINDOWS\temp\地图下载.html")
+        SyncLock 取页锁
+            BeginInvoke(New MethodInvoker(Sub() ToolStripStatusLabel1.Text = "     正在进行搜索,请稍后......"))
+            地图下载 = LobDotCn("http://war3.uuu9.com/Soft/Search.aspx?radiobutton=radiobutton&keyword=" + System.Web.HttpUtility.UrlEncode(TextBox1.Text, System.Text.Encoding.Default), True)
+            Invoke(New MethodInvoker(Sub()
+                地图下载2 = GetString(地图下载, "下载列表</h2>", "<div class=""minbar"">")
+                地图下载2 = TextBox5.Text + 地图下载2
+                My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图下载.html", 网页区域标记 + 地图下载2, False)
+                WebBrowser6.Navigate("C:\WINDOWS\temp\地图下载.html")
+            End Sub))
+        End SyncLock
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
@@ -205,19 +226,23 @@ Public Class Form1
         End Try
     End Sub
     Private Sub 最新地图_简介3()
-        地图简介 = LobDotCn(TextBox6.Text, True)
-        地图简介2 = GetString(地图简介, "<div class=""content"">", "<div class=""m-10 cl"">")
-        地图简介2 = TextBox5.Text + 地图简介2
-        地图简介3 = GetString(地图简介, "<p>&nbsp;</p>", "</p>")
-        TextBox4.Text = GetString(地图简介, "<iframe marginheight=""0"" id=""iframe"" src=""", """")
-        My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图简介.html", 地图简介2 + 地图简介3, False)
-        WebBrowser2.Navigate("C:\WINDOWS\temp\地图简介.html")
-        WebBrowser2.Visible = True
-        PictureBox5.Visible = True
-        Label3.Visible = True
-        PictureBox2.Visible = False
-        ToolStripStatusLabel1.Text = "     正在载入下载地址......"
-        WebBrowser5.Navigate(TextBox4.Text)
+        SyncLock 取页锁
+            地图简介 = LobDotCn(TextBox6.Text, True)
+            Invoke(New MethodInvoker(Sub()
+                地图简介2 = GetString(地图简介, "<div class=""content"">", "<div class=""m-10 cl"">")
+                地图简介2 = TextBox5.Text + 地图简介2
+                地图简介3 = GetString(地图简介, "<p>&nbsp;</p>", "</p>")
+                TextBox4.Text = GetString(地图简介, "<iframe marginheight=""0"" id=""iframe"" src=""", """")
+                My.Computer.FileSystem.WriteAllText("C:\WINDOWS\temp\地图简介.html", 网页区域标记 + 地图简介2 + 地图简介3, False)
+                WebBrowser2.Navigate("C:\WINDOWS\temp\地图简介.html")
+                WebBrowser2.Visible = True
+                PictureBox5.Visible = True
+                Label3.Visible = True
+                PictureBox2.Visible = False
+                ToolStripStatusLabel1.Text = "     正在载入下载地址......"
+                WebBrowser5.Navigate(TextBox4.Text)
+            End Sub))
+        End SyncLock
     End Sub
 
     Private Sub WebBrowser7_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser7.DocumentCompleted

@@ -2,7 +2,8 @@
 ' where Visual Basic binds this source type before the framework's. It loads a local path or an http address
 ' (through the default proxy) on a thread of its own, shows the page's text with its links clickable, and raises
 ' DocumentCompleted on the thread that made it once loaded, also when loading fails. A link click sets StatusText
-' to the link's absolute address and raises NewWindow; unless that is cancelled, it navigates there.
+' to the link's absolute address and raises NewWindow; unless that is cancelled, it navigates there. Like the
+' control it stands for, it refuses a Navigate from any thread but the one that made it.
 Imports System.ComponentModel
 Imports System.Text.RegularExpressions
 
@@ -43,6 +44,7 @@ Namespace Global.System.Windows.Forms
         End Property
 
         Public Sub Navigate(ByVal urlString As String)
+            If Threading.Thread.CurrentThread.ManagedThreadId <> 界面线程 Then Throw New InvalidOperationException("WebBrowser used from a thread other than the one that made it")
             ' A thread of its own: a blocking load on a pool thread can starve the pool that completes it under Mono.
             Dim loader As New Threading.Thread(Sub() Load(urlString.Trim())) With {.IsBackground = True}
             loader.Start()
@@ -67,14 +69,14 @@ Namespace Global.System.Windows.Forms
             界面.Post(Sub() 显示(uri, page), Nothing)
         End Sub
 
-        ' The page's text with a line for each block, its links clickable; the head, scripts and styles are left out.
+        ' The page's text with a line for each block, its links clickable; comments, the head, scripts and styles are left out.
         ' Mono's LinkLabel fails on a mouse move or focus change while its text is empty or its links changed under
         ' the focus, so the text is never empty and the focus leaves before the links change.
         Private Sub 显示(ByVal uri As Uri, ByVal page As String)
             If IsDisposed Then Return
             地址 = uri
             If Focused Then FindForm().ActiveControl = Nothing
-            page = Regex.Replace(page, "<(head|script|style)\b.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
+            page = Regex.Replace(page, "<!--.*?-->\s*|<(head|script|style)\b.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
             Dim shown As New Global.System.Text.StringBuilder
             Dim links As New List(Of LinkArea)
             Dim targets As New List(Of String)
@@ -98,15 +100,6 @@ Namespace Global.System.Windows.Forms
                 Me.Links.Add(links(i).Start, links(i).Length, targets(i))
             Next
             RaiseEvent DocumentCompleted(Me, New WebBrowserDocumentCompletedEventArgs(uri))
-        End Sub
-
-        ' Form1 shows and hides the browsers from its worker threads; the window is only shown or hidden on its own thread.
-        Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
-            If Threading.Thread.CurrentThread.ManagedThreadId = 界面线程 Then
-                MyBase.SetVisibleCore(value)
-            Else
-                界面.Post(Sub() If Not IsDisposed Then MyBase.SetVisibleCore(value), Nothing)
-            End If
         End Sub
 
         Protected Overrides Sub OnLinkClicked(ByVal e As LinkLabelLinkClickedEventArgs)

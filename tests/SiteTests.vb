@@ -2,12 +2,15 @@
 Public Class SiteTests
     Implements IDisposable
 
+    ' Pages fetched from the net are saved marked as coming from the Internet zone.
+    Const InternetZone As String = "<!-- saved from url=(0014)about:internet -->" & vbCrLf
+
     <Fact>
     Sub NewestMapsPageHoldsTheNewestMapsUnderTheHeader()
         Forget("C:\WINDOWS\temp\最新地图.html")
         Dim main = StartMainForm()
         Dim page = Written("C:\WINDOWS\temp\最新地图.html")
-        Assert.StartsWith(main.TextBox2.Text, page)
+        Assert.StartsWith(InternetZone & main.TextBox2.Text, page)
         Dim names = {"仙之侠道 Tower Edition", "三国争霸 6.0", "Tower Defense Classic", "冰封守卫战 2.1"}
         Dim places = names.Select(Function(n) page.IndexOf(">" & n & "</a>")).ToArray()
         Assert.DoesNotContain(-1, places)
@@ -31,7 +34,7 @@ Public Class SiteTests
         Assert.Equal("     搜索完毕......", main.ToolStripStatusLabel1.Text)
         Assert.False(main.Button1.Enabled)
         Dim page = Written("C:\WINDOWS\temp\地图下载.html")
-        Assert.StartsWith(main.TextBox5.Text, page)
+        Assert.StartsWith(InternetZone & main.TextBox5.Text, page)
         Return Text.RegularExpressions.Regex.Matches(page, "<a href=""/Soft/\d+\.html"">([^<]*)</a>").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToArray()
     End Function
 
