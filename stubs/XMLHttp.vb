@@ -9,7 +9,7 @@ Public Class XMLHttp
     Private 字符集 As String
 
     Public Sub Open(ByVal method As String, ByVal url As String, ByVal async As Boolean)
-        地址 = url.Trim()
+        地址 = url
         内容 = Nothing
     End Sub
 
