@@ -41,21 +41,21 @@ Public Class Form1
     Dim 地图简介3 As String
     Dim 地图下载 As String
     Dim 地图下载2 As String
-    Dim 广告1 As String
-    Dim 广告2 As String
-    Dim 广告3 As String
-    Dim 广告4 As String
-    Dim 广告5 As String
-    Dim 广告6 As String
-    Dim ad As String
-    Dim ad2 As String
-    Dim a As String
+    Dim 广告页 As String
+    Dim 广告切换时间 As String
+    Dim 广告1文字 As String
+    Dim 广告1链接 As String
+    Dim 广告2文字 As String
+    Dim 广告2链接 As String
+    Dim 广告1序号 As String
+    Dim 广告2序号 As String
+    Dim 搜索简介状态 As String
     '网上取来的网页存为本地文件后,仍按 Internet 区域打开
     Const 网页区域标记 As String = "<!-- saved from url=(0014)about:internet -->" + vbCrLf
     '取页的线程一次一个,免得互相改写上面的变量
     Dim 取页锁 As New Object
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        a = 0
+        搜索简介状态 = 0
         CheckForIllegalCrossThreadCalls = False
         '皮肤文件名
         m_SkinEngine.SkinFile = "elsario.ssk"
@@ -64,7 +64,7 @@ Public Class Form1
     End Sub
     Private Sub 最新地图()
         Try
-            广告1 = LobDotCn("http://maps.example/war3.html", True)
+            广告页 = LobDotCn("http://maps.example/war3.html", True)
             最新地图变量 = LobDotCn("http://war3.uuu9.com/", True)
             最新地图变量2 = GetString(最新地图变量, "</h3>", "</div>")
             Invoke(New MethodInvoker(Sub()
@@ -249,16 +249,16 @@ Public Class Form1
         Try
             TextBox6.Text = Convert.ToString(WebBrowser7.Url)
             TextBox6.Text = Replace(TextBox6.Text, "file:///C:", "http://war3.uuu9.com")
-            a = 2
+            搜索简介状态 = 2
         Catch
         End Try
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If a = 2 Then
+        If 搜索简介状态 = 2 Then
             Dim thr5 As [Thread] = New [Thread](AddressOf 最新地图_简介3)
             thr5.Start()
-            a = 1
+            搜索简介状态 = 1
         End If
     End Sub
 
@@ -273,79 +273,79 @@ Public Class Form1
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        广告2 = GetString(广告1, "广告切换时间(", ")")
+        广告切换时间 = GetString(广告页, "广告切换时间(", ")")
         Try
-            Timer2.Interval = 广告2 * 1000
-            Timer3.Interval = 广告2 * 1000
+            Timer2.Interval = 广告切换时间 * 1000
+            Timer3.Interval = 广告切换时间 * 1000
         Catch
         End Try
-        If ad = 4 Then
-            ad = 0
+        If 广告1序号 = 4 Then
+            广告1序号 = 0
         End If
-        If ad = 0 Then
-            广告3 = GetString(广告1, "广告1-1文字(", ")")
-            广告4 = GetString(广告1, "广告1-1链接(", ")")
-            LinkLabel1.Text = 广告3
+        If 广告1序号 = 0 Then
+            广告1文字 = GetString(广告页, "广告1-1文字(", ")")
+            广告1链接 = GetString(广告页, "广告1-1链接(", ")")
+            LinkLabel1.Text = 广告1文字
             LinkLabel1.Left = ((Me.Width - LinkLabel1.Width) / 2)
         End If
-        If ad = 1 Then
-            广告3 = GetString(广告1, "广告1-2文字(", ")")
-            广告4 = GetString(广告1, "广告1-2链接(", ")")
-            LinkLabel1.Text = 广告3
+        If 广告1序号 = 1 Then
+            广告1文字 = GetString(广告页, "广告1-2文字(", ")")
+            广告1链接 = GetString(广告页, "广告1-2链接(", ")")
+            LinkLabel1.Text = 广告1文字
             LinkLabel1.Left = ((Me.Width - LinkLabel1.Width) / 2)
         End If
-        If ad = 2 Then
-            广告3 = GetString(广告1, "广告1-3文字(", ")")
-            广告4 = GetString(广告1, "广告1-3链接(", ")")
-            LinkLabel1.Text = 广告3
+        If 广告1序号 = 2 Then
+            广告1文字 = GetString(广告页, "广告1-3文字(", ")")
+            广告1链接 = GetString(广告页, "广告1-3链接(", ")")
+            LinkLabel1.Text = 广告1文字
             LinkLabel1.Left = ((Me.Width - LinkLabel1.Width) / 2)
         End If
-        If ad = 3 Then
-            广告3 = GetString(广告1, "广告1-4文字(", ")")
-            广告4 = GetString(广告1, "广告1-4链接(", ")")
-            LinkLabel1.Text = 广告3
+        If 广告1序号 = 3 Then
+            广告1文字 = GetString(广告页, "广告1-4文字(", ")")
+            广告1链接 = GetString(广告页, "广告1-4链接(", ")")
+            LinkLabel1.Text = 广告1文字
             LinkLabel1.Left = ((Me.Width - LinkLabel1.Width) / 2)
         End If
-        ad = ad + 1
+        广告1序号 = 广告1序号 + 1
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        If ad2 = 4 Then
-            ad2 = 0
+        If 广告2序号 = 4 Then
+            广告2序号 = 0
         End If
-        If ad2 = 0 Then
-            广告5 = GetString(广告1, "广告2-1文字(", ")")
-            广告6 = GetString(广告1, "广告2-1链接(", ")")
-            LinkLabel2.Text = 广告5
+        If 广告2序号 = 0 Then
+            广告2文字 = GetString(广告页, "广告2-1文字(", ")")
+            广告2链接 = GetString(广告页, "广告2-1链接(", ")")
+            LinkLabel2.Text = 广告2文字
             LinkLabel2.Left = (Me.Width - LinkLabel2.Width) / 2
         End If
-        If ad2 = 1 Then
-            广告5 = GetString(广告1, "广告2-2文字(", ")")
-            广告6 = GetString(广告1, "广告2-2链接(", ")")
-            LinkLabel2.Text = 广告5
+        If 广告2序号 = 1 Then
+            广告2文字 = GetString(广告页, "广告2-2文字(", ")")
+            广告2链接 = GetString(广告页, "广告2-2链接(", ")")
+            LinkLabel2.Text = 广告2文字
             LinkLabel2.Left = (Me.Width - LinkLabel2.Width) / 2
         End If
-        If ad2 = 2 Then
-            广告5 = GetString(广告1, "广告2-3文字(", ")")
-            广告6 = GetString(广告1, "广告2-3链接(", ")")
-            LinkLabel2.Text = 广告5
+        If 广告2序号 = 2 Then
+            广告2文字 = GetString(广告页, "广告2-3文字(", ")")
+            广告2链接 = GetString(广告页, "广告2-3链接(", ")")
+            LinkLabel2.Text = 广告2文字
             LinkLabel2.Left = (Me.Width - LinkLabel2.Width) / 2
         End If
-        If ad2 = 3 Then
-            广告5 = GetString(广告1, "广告2-4文字(", ")")
-            广告6 = GetString(广告1, "广告2-4链接(", ")")
-            LinkLabel2.Text = 广告5
+        If 广告2序号 = 3 Then
+            广告2文字 = GetString(广告页, "广告2-4文字(", ")")
+            广告2链接 = GetString(广告页, "广告2-4链接(", ")")
+            LinkLabel2.Text = 广告2文字
             LinkLabel2.Left = (Me.Width - LinkLabel2.Width) / 2
         End If
-        ad2 = ad2 + 1
+        广告2序号 = 广告2序号 + 1
     End Sub
 
     Private Sub LinkLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.Click
-        打开广告链接(广告4)
+        打开广告链接(广告1链接)
     End Sub
 
     Private Sub LinkLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel2.Click
-        打开广告链接(广告6)
+        打开广告链接(广告2链接)
     End Sub
 
     Private Sub 打开广告链接(ByVal 链接 As String)
