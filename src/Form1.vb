@@ -6,30 +6,27 @@ Public Class Form1
     Function LobDotCn(ByVal url_Link As String, ByVal IsGb2312 As Boolean) As String '返回Url信息
         On Error Resume Next
         Application.DoEvents()
-        Dim Result
-        Dim PostString
-        PostString = CreateObject("Microsoft.XMLHttp")
-        With PostString
+        Dim Request
+        Request = CreateObject("Microsoft.XMLHttp")
+        With Request
             .Open("GET", url_Link, False)
             .Send()
             If IsGb2312 Then
-                Result = .ResponseBody
-                LobDotCn = System.Text.Encoding.Default.GetString(Result)
+                LobDotCn = System.Text.Encoding.Default.GetString(.ResponseBody)
             Else
-                Result = .ResponseText
-                LobDotCn = Result.ToString
+                LobDotCn = .ResponseText
             End If
         End With
-        PostString = Nothing
+        Request = Nothing
     End Function
-    Function GetString(ByVal PostString As String, ByVal StartString As String, ByVal EndString As String) As String '截取字符串
+    Function GetString(ByVal SourceString As String, ByVal StartString As String, ByVal EndString As String) As String '截取字符串
         Application.DoEvents()
         Dim p1 As Integer
         Dim p2 As Integer
-        p1 = InStr(PostString, StartString)
-        p2 = InStr(p1 + Len(StartString), PostString, EndString)
+        p1 = InStr(SourceString, StartString)
+        p2 = InStr(p1 + Len(StartString), SourceString, EndString)
         If Not p1 = 0 And Not p2 = 0 Then
-            GetString = Mid(PostString, p1 + Len(StartString), p2 - p1 - Len(StartString))
+            GetString = Mid(SourceString, p1 + Len(StartString), p2 - p1 - Len(StartString))
         Else
             GetString = ""
         End If
@@ -264,7 +261,7 @@ Public Class Form1
 
     Private Sub TextBox1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyUp
         If e.KeyCode = Keys.Enter Then
-            Button1_Click(e, e)
+            Button1_Click(sender, e)
         End If
     End Sub
 
